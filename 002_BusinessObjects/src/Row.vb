@@ -1,0 +1,3 @@
+Public Class Row
+    Public Property Elements As Element()
+End Class
