@@ -4,7 +4,7 @@ Partial Public Class FrmOrderConsole
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' This is built from the toolbar fields when the settings are saved.
+    ''' This is built from the toolbar fields at Load and when the settings are saved.
     ''' </summary>
     Private myConnString As String
 
@@ -21,7 +21,7 @@ Partial Public Class FrmOrderConsole
     Private lastordno As Integer
     Private url As String
 
-    Private Sub FrmConsole_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmConsole_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Cursor = Cursors.WaitCursor
             txtServer.Text = My.Settings.Server
@@ -34,6 +34,8 @@ Partial Public Class FrmOrderConsole
             ' If settings can't be read, loading carries on with whatever the text boxes hold.
             Exit Try
         End Try
+        myConnString = "Server=" + txtServer.Text + ";Port=" + txtPort.Text + ";Uid=root;Pwd=DB_PASSWORD_PLACEHOLDER;Database=" + txtDB.Text + ";Convert Zero Datetime=True"
+        Evnt = New ClsEvent(myConnString)
 
         Try
             Me.Cursor = Cursors.WaitCursor

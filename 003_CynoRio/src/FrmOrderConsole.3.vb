@@ -3,7 +3,7 @@ Imports BusinessObjects
 Partial Public Class FrmOrderConsole
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private cmpName As String
+    Private cmpName As String = Environment.MachineName
     Private newordno As Integer
 
     Private Sub CheckWooComOrders(mnul)

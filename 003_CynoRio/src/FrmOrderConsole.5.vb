@@ -97,7 +97,7 @@ Partial Public Class FrmOrderConsole
     ''' <summary>
     ''' Minimizing hides the form and its taskbar button, and a click on the tray icon restores it.
     ''' </summary>
-    Private Sub RTConsole_Resize(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RTConsole_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         Try
             If Me.WindowState = FormWindowState.Minimized Then
                 Me.Hide()
