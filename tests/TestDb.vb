@@ -55,13 +55,22 @@ Public Module TestDb
     End Function
 
     ''' <summary>
-    ''' Starts the store stand-in with the given orders and products (JSON arrays).
+    ''' Starts the store stand-in with the orders and products of a JSON file.
     ''' </summary>
-    Public Function StartStore(ByVal ordersJson As String, ByVal productsJson As String) As WooStore.Store
-        Dim file As String = Path.GetTempFileName()
-        IO.File.WriteAllText(file, "{""orders"": " & ordersJson & ", ""products"": " & productsJson & "}")
-        Dim store As New WooStore.Store(StorePort, StoreKey, StoreSecret, file)
+    Public Function StartStore(ByVal dataFile As String) As WooStore.Store
+        Dim store As New WooStore.Store(StorePort, StoreKey, StoreSecret, dataFile)
         store.Start()
         Return store
     End Function
+
+    Public Function StartStore(ByVal ordersJson As String, ByVal productsJson As String) As WooStore.Store
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "{""orders"": " & ordersJson & ", ""products"": " & productsJson & "}")
+        Return StartStore(file)
+    End Function
+
+    ''' <summary>
+    ''' The sample store data that the start command serves.
+    ''' </summary>
+    Public ReadOnly SampleStore As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "WooStore", "store.json")
 End Module
