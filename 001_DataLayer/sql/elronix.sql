@@ -1,6 +1,8 @@
 -- The point-of-sale database elronix, in its plainest working form: the tables that the data
 -- layer's backups name (each with the columns that the code's SQL names, else only a key), the
 -- online-ordering tables, and the stored procedures that the console and its libraries call.
+-- Five backups read a table under another name than the one they write (tblstations,
+-- tblrescontacs, tblhottokrewards, tblhotlistservicecodes, tblhotlistsrvpriority): both stand here.
 DROP DATABASE IF EXISTS elronix;
 CREATE DATABASE elronix CHARACTER SET utf8mb4;
 USE elronix;
