@@ -69,6 +69,10 @@ Public Class ConsoleTests
         Assert.Equal("5101", f.grid.Rows(0).Cells(Column(f.grid, "OnlineID").Index).FormattedValue)
         Assert.Equal("(555) 123-4567", f.grid.Rows(0).Cells(Column(f.grid, "Phone").Index).FormattedValue)
         Assert.Equal("2", f.txtCntEvents.Text)
+        ' The events grid keeps its layout when its tab is first shown.
+        f.TabControl1.SelectedTab = f.EventLog
+        Application.DoEvents()
+        Assert.Equal("Event No.", Column(f.gridEvents, "AutoID").HeaderText)
         Assert.False(Column(f.gridEvents, "StoreID").Visible)
 
         Assert.Equal("Harbour Pizza", f.lblBusiness.Text)

@@ -36,14 +36,14 @@ Namespace Utils
     End Class
 
     ''' <summary>
-    ''' HAlignment is applied to the cell style that it was made for, if any.
+    ''' A change of HAlignment is reported to the column that owns it, if any.
     ''' </summary>
     Public Class TextOptions
-        Private ReadOnly style As DataGridViewCellStyle
+        Private ReadOnly changed As Action
         Private align As HorzAlignment
 
-        Public Sub New(ByVal cellStyle As DataGridViewCellStyle)
-            style = cellStyle
+        Public Sub New(ByVal onChange As Action)
+            changed = onChange
         End Sub
 
         Public Property HAlignment As HorzAlignment
@@ -52,10 +52,7 @@ Namespace Utils
             End Get
             Set(ByVal value As HorzAlignment)
                 align = value
-                If style IsNot Nothing Then
-                    style.Alignment = {DataGridViewContentAlignment.NotSet, DataGridViewContentAlignment.MiddleLeft,
-                                       DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleRight}(value)
-                End If
+                If changed IsNot Nothing Then changed()
             End Set
         End Property
     End Class
@@ -68,26 +65,28 @@ Namespace Utils
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As TextOptions
 
-        Public Sub New(Optional ByVal cellStyle As DataGridViewCellStyle = Nothing)
-            TextOptions = New TextOptions(cellStyle)
+        Public Sub New(Optional ByVal onChange As Action = Nothing)
+            TextOptions = New TextOptions(onChange)
         End Sub
     End Class
 
     Public Class FormatInfo
-        Private ReadOnly style As DataGridViewCellStyle
+        Private ReadOnly changed As Action
+        Private format As String = ""
 
-        Public Sub New(ByVal cellStyle As DataGridViewCellStyle)
-            style = cellStyle
+        Public Sub New(ByVal onChange As Action)
+            changed = onChange
         End Sub
 
         Public Property FormatType As FormatType
 
         Public Property FormatString As String
             Get
-                Return style.Format
+                Return format
             End Get
             Set(ByVal value As String)
-                style.Format = value
+                format = value
+                changed()
             End Set
         End Property
     End Class
@@ -163,21 +162,24 @@ End Namespace
 Namespace XtraGrid.Columns
 
     ''' <summary>
-    ''' One bound column of the grid, found by its field name.
+    ''' The settings of one field's column. They are shown on the grid column that stands for the
+    ''' field, and again on a new one when the grid makes its columns again (as it does when it is
+    ''' first shown).
     ''' </summary>
     Public Class GridColumn
-        Private ReadOnly column As DataGridViewColumn
+        Private column As DataGridViewColumn
+        Private captionText As String
+        Private shown As Boolean = True
 
         Public ReadOnly Property AppearanceHeader As AppearanceObject
         Public ReadOnly Property AppearanceCell As AppearanceObject
         Public ReadOnly Property DisplayFormat As FormatInfo
         Public Property ColumnEdit As Object
 
-        Friend Sub New(ByVal gridColumn As DataGridViewColumn)
-            column = gridColumn
-            AppearanceHeader = New AppearanceObject(column.HeaderCell.Style)
-            AppearanceCell = New AppearanceObject(column.DefaultCellStyle)
-            DisplayFormat = New FormatInfo(column.DefaultCellStyle)
+        Friend Sub New()
+            AppearanceHeader = New AppearanceObject(AddressOf Apply)
+            AppearanceCell = New AppearanceObject(AddressOf Apply)
+            DisplayFormat = New FormatInfo(AddressOf Apply)
         End Sub
 
         Public Property Caption As String
@@ -185,27 +187,41 @@ Namespace XtraGrid.Columns
                 Return column.HeaderText
             End Get
             Set(ByVal value As String)
-                column.HeaderText = value
+                captionText = value
+                Apply()
             End Set
         End Property
 
         Public Property Visible As Boolean
             Get
-                Return column.Visible
+                Return shown
             End Get
             Set(ByVal value As Boolean)
-                column.Visible = value
+                shown = value
+                Apply()
             End Set
         End Property
 
-        Friend Shared Function [For](ByVal gridColumn As DataGridViewColumn) As GridColumn
-            If gridColumn.Tag Is Nothing Then gridColumn.Tag = New GridColumn(gridColumn)
-            Return CType(gridColumn.Tag, GridColumn)
-        End Function
+        Friend Sub Attach(ByVal gridColumn As DataGridViewColumn)
+            column = gridColumn
+            column.Tag = Me
+            Apply()
+        End Sub
+
+        Private Sub Apply()
+            Dim alignments As DataGridViewContentAlignment() = {DataGridViewContentAlignment.NotSet, DataGridViewContentAlignment.MiddleLeft,
+                                                                DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleRight}
+            If captionText IsNot Nothing Then column.HeaderText = captionText
+            column.Visible = shown
+            column.HeaderCell.Style.Alignment = alignments(AppearanceHeader.TextOptions.HAlignment)
+            column.DefaultCellStyle.Alignment = alignments(AppearanceCell.TextOptions.HAlignment)
+            column.DefaultCellStyle.Format = DisplayFormat.FormatString
+        End Sub
     End Class
 
     Public Class GridColumnCollection
         Private ReadOnly grid As DataGridView
+        Private ReadOnly byField As New Dictionary(Of String, GridColumn)
 
         Friend Sub New(ByVal gridControl As DataGridView)
             grid = gridControl
@@ -217,7 +233,11 @@ Namespace XtraGrid.Columns
         Default Public ReadOnly Property Item(ByVal fieldName As String) As GridColumn
             Get
                 For Each c As DataGridViewColumn In grid.Columns
-                    If c.DataPropertyName = fieldName Then Return GridColumn.For(c)
+                    If c.DataPropertyName = fieldName Then
+                        If Not byField.ContainsKey(fieldName) Then byField(fieldName) = New GridColumn
+                        byField(fieldName).Attach(c)
+                        Return byField(fieldName)
+                    End If
                 Next
                 Return Nothing
             End Get
@@ -225,6 +245,12 @@ Namespace XtraGrid.Columns
 
         Public Sub Clear()
             grid.Columns.Clear()
+            byField.Clear()
+        End Sub
+
+        Friend Sub Added(ByVal gridColumn As DataGridViewColumn)
+            Dim settings As GridColumn = Nothing
+            If byField.TryGetValue(gridColumn.DataPropertyName, settings) Then settings.Attach(gridColumn)
         End Sub
     End Class
 
@@ -285,6 +311,7 @@ Namespace XtraGrid.Views.Grid
 
         Private WithEvents grid As GridControl
         Private focusedRow As Integer = -1
+        Private fitted As Boolean
 
         Public Event FocusedRowChanged(ByVal sender As Object, ByVal e As FocusedRowChangedEventArgs)
         Public Event ColumnFilterChanged As EventHandler
@@ -323,6 +350,18 @@ Namespace XtraGrid.Views.Grid
 
         Public Sub BestFitColumns()
             grid.AutoResizeColumns()
+            fitted = True
+        End Sub
+
+        Private Sub Grid_DataSourceChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grid.DataSourceChanged
+            fitted = False
+        End Sub
+
+        ''' <summary>
+        ''' Columns that the grid makes again for the same data are fitted again.
+        ''' </summary>
+        Private Sub Grid_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grid.DataBindingComplete
+            If fitted Then grid.AutoResizeColumns()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -356,6 +395,7 @@ Namespace XtraGrid.Views.Grid
         End Sub
 
         Private Sub Grid_ColumnAdded(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles grid.ColumnAdded
+            _Columns.Added(e.Column)
             Dim field As String = e.Column.DataPropertyName
             Dim menu As New ContextMenuStrip
             AddHandler menu.Opening, Sub() FillFilterMenu(menu, field)
