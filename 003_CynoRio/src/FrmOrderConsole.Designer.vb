@@ -158,6 +158,7 @@ Partial Class FrmOrderConsole
         Me.txtRecord.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.txtRecord.Name = "txtRecord"
         Me.txtRecord.Size = New System.Drawing.Size(80, 25)
+        Me.txtRecord.Control.MinimumSize = New System.Drawing.Size(80, 0)
         '
         'ToolStrip2
         '
@@ -177,6 +178,7 @@ Partial Class FrmOrderConsole
         '
         Me.txtServer.Name = "txtServer"
         Me.txtServer.Size = New System.Drawing.Size(140, 25)
+        Me.txtServer.Control.MinimumSize = New System.Drawing.Size(140, 0)
         '
         'ToolStripLabel5
         '
@@ -187,6 +189,7 @@ Partial Class FrmOrderConsole
         '
         Me.txtPort.Name = "txtPort"
         Me.txtPort.Size = New System.Drawing.Size(60, 25)
+        Me.txtPort.Control.MinimumSize = New System.Drawing.Size(60, 0)
         '
         'ToolStripLabel6
         '
@@ -197,6 +200,7 @@ Partial Class FrmOrderConsole
         '
         Me.txtDB.Name = "txtDB"
         Me.txtDB.Size = New System.Drawing.Size(100, 25)
+        Me.txtDB.Control.MinimumSize = New System.Drawing.Size(100, 0)
         '
         'tspInterval
         '
@@ -207,6 +211,7 @@ Partial Class FrmOrderConsole
         '
         Me.txtInterval.Name = "txtInterval"
         Me.txtInterval.Size = New System.Drawing.Size(70, 25)
+        Me.txtInterval.Control.MinimumSize = New System.Drawing.Size(70, 0)
         '
         'tspLoadCreds
         '
