@@ -14,11 +14,7 @@ Public Class ConsoleTests
     Private console As FrmOrderConsole
 
     Public Sub New()
-        TestDb.Reset()
-        Settings.Default.Server = "127.0.0.1"
-        Settings.Default.Port = TestDb.Port
-        Settings.Default.DB = "elronix"
-        Settings.Default.Interval = 60000
+        TestDb.Reset(withConsoleSettings:=True)
         store = TestDb.StartStore(TestDb.SampleStore)
     End Sub
 

@@ -1,6 +1,5 @@
 Imports BusinessObjects
 Imports CynoRio
-Imports Settings = CynoRio.My.MySettings
 
 ''' <summary>
 ''' The order check and the inventory sync, end to end through the console's buttons against the
@@ -13,11 +12,7 @@ Public Class OrderCheckTests
     Private console As FrmOrderConsole
 
     Public Sub New()
-        TestDb.Reset()
-        Settings.Default.Server = "127.0.0.1"
-        Settings.Default.Port = TestDb.Port
-        Settings.Default.DB = "elronix"
-        Settings.Default.Interval = 60000
+        TestDb.Reset(withConsoleSettings:=True)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

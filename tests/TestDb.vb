@@ -19,9 +19,15 @@ Public Module TestDb
 
     ''' <summary>
     ''' Empties the tables that the tests write, and stores the store's record pointing at the
-    ''' store stand-in.
+    ''' store stand-in; the console's settings can be pointed at this database too.
     ''' </summary>
-    Public Sub Reset()
+    Public Sub Reset(Optional ByVal withConsoleSettings As Boolean = False)
+        If withConsoleSettings Then
+            CynoRio.My.MySettings.Default.Server = "127.0.0.1"
+            CynoRio.My.MySettings.Default.Port = Port
+            CynoRio.My.MySettings.Default.DB = "elronix"
+            CynoRio.My.MySettings.Default.Interval = 60000
+        End If
         For Each t In {"tblorder", "tblorderdetails", "tblorderolid", "tblevents", "tblsysdef", "tblinventoryol", "tblwoocom", "tblgctrans"}
             Exec("TRUNCATE TABLE " & t)
         Next
