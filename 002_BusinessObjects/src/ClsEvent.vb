@@ -6,7 +6,6 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class ClsEvent
     Private da As DataAccess
-    Private connString As String
 
     ' The event held by the second constructor, written by InsertFlag.
     Dim userIn As String
@@ -19,7 +18,6 @@ Public Class ClsEvent
 
     Public Sub New(ByVal myConnString As String)
         da = New DataAccess(myConnString)
-        connString = myConnString
     End Sub
 
     Public Sub New(ByVal myConnString As String, ByVal iUserIn As String, ByVal iUserOver As String, ByVal iEventType As String,

@@ -19,7 +19,6 @@ Namespace Utils
         None
         Numeric
         DateTime
-        Custom
     End Enum
 
     Public Enum DefaultBoolean
