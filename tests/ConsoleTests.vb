@@ -86,6 +86,17 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
+    Public Sub AStartWithAPortTooLongOpensWithTheErrorAndASavedGoodPortConnects()
+        Settings.Default.Port = "99999999999"
+        Dim f As FrmOrderConsole = OpenConsole()
+        Assert.True(f.Visible)
+        Assert.StartsWith("ERROR: ", f.statusbarlbl.Text)
+        f.txtPort.Text = TestDb.Port
+        f.tspLoadCreds.PerformClick()
+        Assert.Equal("Harbour Pizza", f.lblBusiness.Text)
+    End Sub
+
+    <Fact>
     Public Sub SaveSettingsRefusesIntervalsOutOfRangeAndSavesAGoodOne()
         Dim f As FrmOrderConsole = OpenConsole()
         f.txtInterval.Text = "59999"
@@ -213,12 +224,16 @@ Public Class ConsoleTests
         TestDb.Exec("UPDATE tblorder SET Firstname = 'Raj' WHERE OnlineID = 5102")
         Dim f As FrmOrderConsole = OpenConsole()
         Assert.Equal("2", f.txtCntOrders.Text)
-        Dim menu As ContextMenuStrip = Column(f.grid, "Firstname").HeaderCell.ContextMenuStrip
-        menu.Show(f.grid, 0, 0)
-        menu.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Raj").PerformClick()
+        Dim header As DataGridViewColumn = Column(f.grid, "Firstname")
+        Dim rightClick As Action = Sub() GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(f.grid, {New DataGridViewCellMouseEventArgs(header.Index, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))})
+        rightClick()
+        Assert.True(header.HeaderCell.ContextMenuStrip.Visible)
+        header.HeaderCell.ContextMenuStrip.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Raj").PerformClick()
         Assert.Equal("1", f.txtCntOrders.Text)
-        menu.Show(f.grid, 0, 0)
-        menu.Items(0).PerformClick()
+        rightClick()
+        Assert.True(header.HeaderCell.ContextMenuStrip.Visible)
+        header.HeaderCell.ContextMenuStrip.Items(0).PerformClick()
         Assert.Equal("2", f.txtCntOrders.Text)
     End Sub
 

@@ -97,19 +97,16 @@ Public Class OrderCheckTests
 
     <Fact>
     Public Sub AnInventorySyncSendsOnlineStockPlusTheChangeAndMarksTheAcceptedOnes()
-        TestDb.Exec("INSERT INTO tblinventoryol (SKU, OnlineID, QTY) VALUES ('PZ-L', 201, -2), ('BV-COLA', 202, 12), ('SL-GD', 203, 5)")
+        TestDb.Exec("INSERT INTO tblinventoryol (SKU, OnlineID, QTY) VALUES ('PZ-L', 201, -2), ('X', 999, 1), ('BV-COLA', 202, 12), ('SL-GD', 203, 5)")
         Dim f As FrmOrderConsole = OpenConsole(TestDb.SampleStore)
         f.tspSyncInv.PerformClick()
 
         Assert.Equal("Inventory Sync Performed", f.statusbarlbl.Text)
-        Assert.Equal({"18", "60"}, {StockOf(201), StockOf(202)})
-        ' The store refuses a stock change for the salad, which does not manage its stock.
-        Assert.Equal({"201:True", "202:True", "203:False"}, Descriptions("SELECT CONCAT(OnlineID, ':', IF(Synced, 'True', 'False')) FROM tblinventoryol ORDER BY AutoID"))
+        Assert.Equal({"18", "60", "0"}, {StockOf(201), StockOf(202), StockOf(203)})
+        ' The store does not know product 999, so only its row stays unsynced.
+        Assert.Equal({"201:True", "999:False", "202:True", "203:True"}, Descriptions("SELECT CONCAT(OnlineID, ':', IF(Synced, 'True', 'False')) FROM tblinventoryol ORDER BY AutoID"))
 
-        ' A product that the store does not know ends the sync, and nothing more is marked.
-        TestDb.Exec("INSERT INTO tblinventoryol (SKU, OnlineID, QTY) VALUES ('FR', 204, 1), ('X', 999, 1)")
         f.tspSyncInv.PerformClick()
-        Assert.Equal("Unable To Sync Inventory", f.statusbarlbl.Text)
-        Assert.Equal(2L, CLng(TestDb.Exec("SELECT COUNT(*) FROM tblinventoryol WHERE Synced = 1")))
+        Assert.Equal({"18", "60", "0"}, {StockOf(201), StockOf(202), StockOf(203)})
     End Sub
 End Class

@@ -34,10 +34,10 @@ Partial Public Class FrmOrderConsole
             ' If settings can't be read, loading carries on with whatever the text boxes hold.
             Exit Try
         End Try
-        myConnString = "Server=" + txtServer.Text + ";Port=" + txtPort.Text + ";Uid=root;Pwd=DB_PASSWORD_PLACEHOLDER;Database=" + txtDB.Text + ";Convert Zero Datetime=True"
-        Evnt = New ClsEvent(myConnString)
 
         Try
+            myConnString = "Server=" + txtServer.Text + ";Port=" + txtPort.Text + ";Uid=root;Pwd=DB_PASSWORD_PLACEHOLDER;Database=" + txtDB.Text + ";Convert Zero Datetime=True"
+            Evnt = New ClsEvent(myConnString)
             Me.Cursor = Cursors.WaitCursor
             Dim csr = New ClsCR(myConnString)
             Try

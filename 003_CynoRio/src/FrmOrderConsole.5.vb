@@ -216,19 +216,18 @@ Partial Public Class FrmOrderConsole
             ' knows which PUTs the shop accepted.
             dt.Columns.Add("Synced")
             For Each row As DataRow In dt.Rows()
-                ' OnlineID is converted to Integer for this call. A non-numeric value or a failed
-                ' GET is not caught inside the loop and ends the whole sync.
-                Dim p = GetOnlineProduct(row("OnlineID").ToString)
-                Dim StockAhead As Decimal = p.Stock_Quantity
-                ' The shop's current quantity plus the local QTY is sent, so QTY counts as a
-                ' change rather than a total. For example, 5 online and a QTY of 3 sends "8". The
-                ' number goes inside quotes in the JSON body.
-                Dim sFieldData As String = "{ ""stock_quantity"":  """ & (StockAhead + row("QTY")) & """}"
-                Dim sfullUrl As String = cr.OnlineAddress
-                sfullUrl = sfullUrl & "/wp-json/wc/v3/products/" & row("OnlineID").ToString
-
-                ' A failed PUT only marks this row "False", and the loop goes on to the next item.
+                ' A failed GET or PUT only marks this row "False", and the loop goes on to the next
+                ' item.
                 Try
+                    ' OnlineID is converted to Integer for this call.
+                    Dim p = GetOnlineProduct(row("OnlineID").ToString)
+                    Dim StockAhead As Decimal = p.Stock_Quantity
+                    ' The shop's current quantity plus the local QTY is sent, so QTY counts as a
+                    ' change rather than a total. For example, 5 online and a QTY of 3 sends "8". The
+                    ' number goes inside quotes in the JSON body.
+                    Dim sFieldData As String = "{ ""stock_quantity"":  """ & (StockAhead + row("QTY")) & """}"
+                    Dim sfullUrl As String = cr.OnlineAddress
+                    sfullUrl = sfullUrl & "/wp-json/wc/v3/products/" & row("OnlineID").ToString
                     SendHTTPRequest(sfullUrl, cr.OnlinePK, cr.OnlineHK, "PUT", sFieldData)
                     row("Synced") = "True"
                 Catch ex As Exception
@@ -331,8 +330,8 @@ Partial Public Class FrmOrderConsole
         End Try
     End Function
     ''' <summary>
-    ''' Success is shown whenever SyncInventory returns. Single-item PUT failures do not change this
-    ''' message.
+    ''' Success is shown whenever SyncInventory returns. Single-item GET or PUT failures do not
+    ''' change this message.
     ''' </summary>
     Private Sub tspSyncInv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tspSyncInv.Click
         Try

@@ -401,6 +401,13 @@ Namespace XtraGrid.Views.Grid
             e.Column.HeaderCell.ContextMenuStrip = menu
         End Sub
 
+        ''' <summary>
+        ''' Mono never shows a header cell's menu by itself, so a right click on a header opens it.
+        ''' </summary>
+        Private Sub Grid_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles grid.ColumnHeaderMouseClick
+            If e.Button = MouseButtons.Right Then grid.Columns(e.ColumnIndex).HeaderCell.ContextMenuStrip.Show(Cursor.Position)
+        End Sub
+
         Private Sub FillFilterMenu(ByVal menu As ContextMenuStrip, ByVal field As String)
             Dim view As DataView = CType(grid.DataSource, DataTable).DefaultView
             menu.Items.Clear()

@@ -5,7 +5,6 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
-Imports System.Text.RegularExpressions
 
 Public Class ExportInformations
     Public Property ExportTableStructure As Boolean = True
@@ -54,7 +53,6 @@ Public Class MySqlBackup
                 Dim name As String = QuoteName(table.Key)
                 If ExportInfo.ExportTableStructure Then
                     Dim create As String = Query("SHOW CREATE TABLE " & name, 1)(0)
-                    If ExportInfo.ResetAutoIncrement Then create = Regex.Replace(create, " AUTO_INCREMENT=\d+", "")
                     w.WriteLine("DROP TABLE IF EXISTS " & name & ";")
                     w.WriteLine(create & ";")
                 End If

@@ -89,12 +89,8 @@ Public Class Store
                 Using reader As New StreamReader(request.InputStream, Encoding.UTF8)
                     change = json.DeserializeObject(reader.ReadToEnd())
                 End Using
-                ' A product that does not manage its stock refuses a stock change.
-                If change.ContainsKey("stock_quantity") Then
-                    If Not CBool(product("manage_stock")) Then
-                        body = Failure("woocommerce_rest_product_invalid_stock", "The product does not manage its stock.")
-                        Return 400
-                    End If
+                ' A product that does not manage its stock answers a stock change unchanged.
+                If change.ContainsKey("stock_quantity") AndAlso CBool(product("manage_stock")) Then
                     product("stock_quantity") = Convert.ToDecimal(change("stock_quantity"), CultureInfo.InvariantCulture)
                 End If
             End If
