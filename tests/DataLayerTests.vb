@@ -39,15 +39,17 @@ Public Class DataLayerTests
         Dim table As DataTable = da.GetDataSet("usp_SelectOrderByOnlineID", CommandType.StoredProcedure, p).Tables(0)
         Assert.Equal(1, table.Rows.Count)
         Assert.Equal(7, table.Rows(0)("OrderNo"))
+        ' A second query on the same instance returns its own columns only.
+        Assert.Equal({"MID"}, da.GetDataSet("SELECT MID FROM tblgctrans", CommandType.Text, Nothing).Tables(0).Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
     End Sub
 
     <Fact>
     Public Sub SaveWritesAddedAndChangedRowsBack()
         TestDb.Exec("INSERT INTO tblgctrans (MID, Amount) VALUES ('M1', 1)")
-        Dim ds As DataSet = da.GetDataSet("SELECT * FROM tblgctrans", CommandType.Text, Nothing)
+        Dim ds As DataSet = da.GetDataSet("SELECT * FROM tblgctrans WHERE Amount > @min", CommandType.Text, {New MySqlParameter("@min", 0)})
         ds.Tables(0).Rows(0)("Amount") = 9D
         ds.Tables(0).Rows.Add(Nothing, New Date(2026, 1, 2), "M2", 3D)
-        da.Save(ds, "tblgctrans", "SELECT * FROM tblgctrans", CommandType.Text)
+        da.Save(ds, "tblgctrans", "SELECT * FROM tblgctrans WHERE Amount > @min", CommandType.Text, {New MySqlParameter("@min", 0)})
         Dim saved As DataTable = TestDb.Rows("SELECT MID, Amount FROM tblgctrans ORDER BY AutoID")
         Assert.Equal({"M1:9.0000", "M2:3.0000"}, saved.Rows.Cast(Of DataRow).Select(Function(r) r("MID") & ":" & r("Amount")))
     End Sub
@@ -118,6 +120,7 @@ Public Class DataLayerTests
     ''' </summary>
     <Fact>
     Public Sub EveryBackupExportsAndRestores()
+        TestDb.Exec("INSERT INTO tblinventory (SKU, PercentPrice1, Price1) VALUES ('PZ-L', '10', '18.50')")
         Dim dir As String = Path.Combine(Path.GetTempPath(), "backups-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim backups = GetType(DataAccess).GetMethods().Where(Function(m) m.Name.StartsWith("BackUP") OrElse m.Name = "ExportOLSKUs").ToList()
@@ -133,6 +136,8 @@ Public Class DataLayerTests
         Assert.Equal(TestDb.Exec("SELECT COUNT(*) FROM information_schema.TABLES WHERE TABLE_SCHEMA = 'elronix'"),
                      TestDb.Exec("SELECT COUNT(*) FROM information_schema.TABLES WHERE TABLE_SCHEMA = 'elronix_restore'"))
         For Each m In backups
+            ' The backups without CREATE TABLE insert into the restored table, so it is emptied first.
+            TestDb.Exec("DELETE FROM elronix_restore.tblinventory")
             restored.Restore(Path.Combine(dir, m.Name & ".sql"), "elronix_restore")
         Next
     End Sub
@@ -168,6 +173,7 @@ Public Class DataLayerTests
     <Fact>
     Public Sub RepairDBConvertsEveryTableToInnoDB()
         TestDb.Exec("ALTER TABLE tblgctrans ENGINE = MyISAM")
+        da.GetDataSet("SELECT 1 AS One", CommandType.Text, Nothing)
         da.RepairDB()
         Assert.Equal(0L, CLng(TestDb.Exec("SELECT COUNT(*) FROM information_schema.TABLES WHERE TABLE_SCHEMA = 'elronix' AND ENGINE <> 'InnoDB'")))
     End Sub

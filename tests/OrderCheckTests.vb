@@ -39,8 +39,8 @@ Public Class OrderCheckTests
 
         Assert.Equal({"5101", "5102"}, Descriptions("SELECT OnlineID FROM tblorder ORDER BY OrderNo"))
         Dim order As DataRow = TestDb.Rows("SELECT * FROM tblorder WHERE OnlineID = 5101").Rows(0)
-        Assert.Equal({"Local Delivery", "5551234567", "Ring the side door", "5.0000", "0.7500", "3.0000", "30.3500", "True"},
-                     {"OrderType", "Phone", "OrderTag", "DeliveryFee", "DelTax", "OnlineTip", "InitOrdTot", "AllowText"}.Select(Function(c) order(c).ToString()))
+        Assert.Equal({"Local Delivery", "5551234567", "Ring the side door", "5.0000", "0.7500", "3.0000", "30.3500", "True", "0"},
+                     {"OrderType", "Phone", "OrderTag", "DeliveryFee", "DelTax", "OnlineTip", "InitOrdTot", "AllowText", "Split"}.Select(Function(c) order(c).ToString()))
         Assert.Equal({"PZ-L Large Pizza 1.0000", " Extra cheese  1.0000", " Mushrooms  1.0000", "BV-COLA Cola 2.0000",
                       "BT Beverage Deposit 2.0000", "WELCOME5 Online Coupon 1.0000"},
                      Descriptions("SELECT CONCAT(SKU, ' ', Description, ' ', QTYShipped) FROM tblorderdetails WHERE OrderNo = @0 ORDER BY AutoID", order("OrderNo")))
@@ -108,5 +108,17 @@ Public Class OrderCheckTests
 
         f.tspSyncInv.PerformClick()
         Assert.Equal({"18", "60", "0"}, {StockOf(201), StockOf(202), StockOf(203)})
+
+        ' An item that cannot be marked synced ends the sync with an error.
+        TestDb.Exec("INSERT INTO tblinventoryol (SKU, OnlineID, QTY) VALUES ('PZ-L', 201, 1)")
+        Dim create As Object = TestDb.Rows("SHOW CREATE PROCEDURE usp_UpdateInventoryOLSynced").Rows(0)("Create Procedure")
+        TestDb.Exec("DROP PROCEDURE usp_UpdateInventoryOLSynced")
+        Try
+            f.tspSyncInv.PerformClick()
+        Finally
+            TestDb.Exec(create.ToString())
+        End Try
+        Assert.Equal("Unable To Sync Inventory", f.statusbarlbl.Text)
+        Assert.False(CBool(TestDb.Exec("SELECT Synced FROM tblinventoryol WHERE AutoID = 5")))
     End Sub
 End Class

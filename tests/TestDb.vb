@@ -28,7 +28,7 @@ Public Module TestDb
             CynoRio.My.MySettings.Default.DB = "elronix"
             CynoRio.My.MySettings.Default.Interval = 60000
         End If
-        For Each t In {"tblorder", "tblorderdetails", "tblorderolid", "tblevents", "tblsysdef", "tblinventoryol", "tblwoocom", "tblgctrans"}
+        For Each t In {"tblorder", "tblorderdetails", "tblorderolid", "tblevents", "tblsysdef", "tblinventoryol", "tblinventory", "tblwoocom", "tblgctrans"}
             Exec("TRUNCATE TABLE " & t)
         Next
         Exec("INSERT INTO tblsysdef (CompanyName, A1, City, Phone, Email, StoreID, Rel, RegDate, OnlineAddress, OnlinePK, OnlineHK, WSH, WSPrt, WSDB) " &

@@ -1,8 +1,6 @@
 -- The point-of-sale database elronix, in its plainest working form: the tables that the data
 -- layer's backups name (each with the columns that the code's SQL names, else only a key), the
 -- online-ordering tables, and the stored procedures that the console and its libraries call.
--- Five backups read a table under another name than the one they write (tblstations,
--- tblrescontacs, tblhottokrewards, tblhotlistservicecodes, tblhotlistsrvpriority): both stand here.
 DROP DATABASE IF EXISTS elronix;
 CREATE DATABASE elronix CHARACTER SET utf8mb4;
 USE elronix;
@@ -77,13 +75,11 @@ CREATE TABLE tblhotlistprovince (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY)
 CREATE TABLE tblhotlistrea (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistreact (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistreps (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
-CREATE TABLE tblhotlistserviccodes (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistservicebilloptions (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistservicecodes (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistshippers (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistsrvlocation (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistsrvpriority (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
-CREATE TABLE tblhotlistsrvprioroty (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistsrvtype (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistsubcategory (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistsupclass (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
@@ -102,7 +98,6 @@ CREATE TABLE tblhotlistvmake (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistvmodel (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistvn (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblhotlistwh (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
-CREATE TABLE tblhottokrewards (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblinventory (
   SKU VARCHAR(45) NOT NULL PRIMARY KEY,
   `Description` VARCHAR(255), `ModelNo` VARCHAR(100), `Commodity` VARCHAR(100), `QTYPerCase` VARCHAR(100),
@@ -195,7 +190,6 @@ CREATE TABLE tblrentals (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblresact (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblresadmittance (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblresapplication (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
-CREATE TABLE tblrescontacs (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblrescontacts (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblresident (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblresidentmedication (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
@@ -210,7 +204,6 @@ CREATE TABLE tblservicecodes (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblserviceitems (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblserviceitemsdropped (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblstatement (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
-CREATE TABLE tblstations (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblsupplier (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblsuppliertender (AutoID INT NOT NULL AUTO_INCREMENT PRIMARY KEY);
 CREATE TABLE tblsysdef (

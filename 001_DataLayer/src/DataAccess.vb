@@ -184,11 +184,11 @@ Public Class DataAccess
             cmd.CommandText = commandText
             cmd.Connection = conn
             cmd.Parameters.Clear()
-            ' ds is a field, so every call fills and returns the same DataSet instance. Clear
-            ' removes the rows of every table in it but keeps the tables and their columns. A
+            ' ds is a field, so every call fills and returns the same DataSet instance. Reset
+            ' removes its rows and tables, so each result holds only this query's columns. A
             ' caller still holding the result of an earlier call sees it emptied and refilled
             ' here.
-            ds.Clear()
+            ds.Reset()
             If parameters IsNot Nothing Then cmd.Parameters.AddRange(parameters)
 
             da.SelectCommand = cmd
@@ -217,6 +217,7 @@ Public Class DataAccess
             cmd.Connection = conn
             cmd.CommandType = commandType
             cmd.CommandText = commandText
+            cmd.Parameters.Clear()
             If params IsNot Nothing Then cmd.Parameters.AddRange(params)
             da.SelectCommand = cmd
             ' The builder is never read but must exist before Update. Creating it attaches it to
@@ -897,7 +898,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -955,7 +956,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -1519,7 +1520,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -1570,7 +1571,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -1619,7 +1620,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, OnPromo, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -1668,7 +1669,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, OnPromo, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -2569,7 +2570,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -2624,7 +2625,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -2681,7 +2682,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, OnPromo, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -2737,7 +2738,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblinventory", "SELECT SKU, Description, ModelNo, Commodity, QTYPerCase, BINNo, ShelfNo, " +
                                       "Department, Category, Subcategory, Custom1, Rental, RentalDuration, GroupCode, LateFee, LateFeeGroup, " +
                                       "Notes, Mfg, MfgSKU, PreferredSupplier, PreferredSupplierSKU, AltSupplier, AltSupplierSKU, PercentPrice1, " +
-                                      "PercentPrice2, PercentPrice3, PercentPrice4, PercentPrice1, Price1, Price2, Price3, Price4, Price5, " +
+                                      "PercentPrice2, PercentPrice3, PercentPrice4, Price1, Price2, Price3, Price4, Price5, " +
                                       "Tax1Taxable, Tax2Taxable, Commission, TagItem, BreakQTY, BreakPrice, Active, Barcode, PriceMerge, FOB, " +
                                       "TagDescription, GCQ, GCQSKU, OnPromo, AisleNo, NonSysTax1, NonSysTax2, Freight, PrgValue, MbrDuration, " +
                                       "Brand, LP, AltAisleNo, AltShelfNo, AltBINNo, ExclOrd, AssignedUsername, UnitOfMeasure, AltUnitOfMeasure, " +
@@ -2848,7 +2849,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblresact", "SELECT * FROM tblresact;")
             tablesToBeExportedDic.Add("tblresadmittance", "SELECT * FROM tblresadmittance;")
             tablesToBeExportedDic.Add("tblresapplication", "SELECT * FROM tblresapplication;")
-            tablesToBeExportedDic.Add("tblrescontacts", "SELECT * FROM tblrescontacs;")
+            tablesToBeExportedDic.Add("tblrescontacts", "SELECT * FROM tblrescontacts;")
             tablesToBeExportedDic.Add("tblresident", "SELECT * FROM tblresident;")
             tablesToBeExportedDic.Add("tblresidentmedication", "SELECT * FROM tblresidentmedication;")
             tablesToBeExportedDic.Add("tblresidentmedicationhistory", "SELECT * FROM tblresidentmedicationhistory;")
@@ -2883,7 +2884,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblresact", "SELECT * FROM tblresact;")
             tablesToBeExportedDic.Add("tblresadmittance", "SELECT * FROM tblresadmittance;")
             tablesToBeExportedDic.Add("tblresapplication", "SELECT * FROM tblresapplication;")
-            tablesToBeExportedDic.Add("tblrescontacts", "SELECT * FROM tblrescontacs;")
+            tablesToBeExportedDic.Add("tblrescontacts", "SELECT * FROM tblrescontacts;")
             tablesToBeExportedDic.Add("tblresident", "SELECT * FROM tblresident;")
             tablesToBeExportedDic.Add("tblresidentmedication", "SELECT * FROM tblresidentmedication;")
             tablesToBeExportedDic.Add("tblresidentmedicationhistory", "SELECT * FROM tblresidentmedicationhistory;")
@@ -3395,10 +3396,10 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblhotlistreps", "SELECT * FROM tblhotlistreps;")
             tablesToBeExportedDic.Add("tblhotlistservicebilloptions", "SELECT * FROM tblhotlistservicebilloptions;")
             tablesToBeExportedDic.Add("tblhotlist", "SELECT * FROM tblhotlist;")
-            tablesToBeExportedDic.Add("tblhotlistserviccodes", "SELECT * FROM tblhotlistservicecodes;")
+            tablesToBeExportedDic.Add("tblhotlistservicecodes", "SELECT * FROM tblhotlistservicecodes;")
             tablesToBeExportedDic.Add("tblhotlistshippers", "SELECT * FROM tblhotlistshippers;")
             tablesToBeExportedDic.Add("tblhotlistsrvlocation", "SELECT * FROM tblhotlistsrvlocation;")
-            tablesToBeExportedDic.Add("tblhotlistsrvprioroty", "SELECT * FROM tblhotlistsrvpriority;")
+            tablesToBeExportedDic.Add("tblhotlistsrvpriority", "SELECT * FROM tblhotlistsrvpriority;")
             tablesToBeExportedDic.Add("tblhotlistsrvtype", "SELECT * FROM tblhotlistsrvtype;")
             tablesToBeExportedDic.Add("tblhotlistsubcategory", "SELECT * FROM tblhotlistsubcategory;")
             tablesToBeExportedDic.Add("tblhotlistsupclass", "SELECT * FROM tblhotlistsupclass;")
@@ -3410,7 +3411,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblhotlisttender", "SELECT * FROM tblhotlisttender;")
             tablesToBeExportedDic.Add("tblhotlistterms", "SELECT * FROM tblhotlistterms;")
             tablesToBeExportedDic.Add("tblhotlisttimezones", "SELECT * FROM tblhotlisttimezones;")
-            tablesToBeExportedDic.Add("tblhotlisttokrewards", "SELECT * FROM tblhottokrewards;")
+            tablesToBeExportedDic.Add("tblhotlisttokrewards", "SELECT * FROM tblhotlisttokrewards;")
             tablesToBeExportedDic.Add("tblhotlistum", "SELECT * FROM tblhotlistum;")
             tablesToBeExportedDic.Add("tblhotlistvcondition", "SELECT * FROM tblhotlistvcondition;")
             tablesToBeExportedDic.Add("tblhotlistvmake", "SELECT * FROM tblhotlistvmake;")
@@ -3479,10 +3480,10 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblhotlistreps", "SELECT * FROM tblhotlistreps;")
             tablesToBeExportedDic.Add("tblhotlistservicebilloptions", "SELECT * FROM tblhotlistservicebilloptions;")
             tablesToBeExportedDic.Add("tblhotlist", "SELECT * FROM tblhotlist;")
-            tablesToBeExportedDic.Add("tblhotlistserviccodes", "SELECT * FROM tblhotlistservicecodes;")
+            tablesToBeExportedDic.Add("tblhotlistservicecodes", "SELECT * FROM tblhotlistservicecodes;")
             tablesToBeExportedDic.Add("tblhotlistshippers", "SELECT * FROM tblhotlistshippers;")
             tablesToBeExportedDic.Add("tblhotlistsrvlocation", "SELECT * FROM tblhotlistsrvlocation;")
-            tablesToBeExportedDic.Add("tblhotlistsrvprioroty", "SELECT * FROM tblhotlistsrvpriority;")
+            tablesToBeExportedDic.Add("tblhotlistsrvpriority", "SELECT * FROM tblhotlistsrvpriority;")
             tablesToBeExportedDic.Add("tblhotlistsrvtype", "SELECT * FROM tblhotlistsrvtype;")
             tablesToBeExportedDic.Add("tblhotlistsubcategory", "SELECT * FROM tblhotlistsubcategory;")
             tablesToBeExportedDic.Add("tblhotlistsupclass", "SELECT * FROM tblhotlistsupclass;")
@@ -3494,7 +3495,7 @@ Public Class DataAccess
             tablesToBeExportedDic.Add("tblhotlisttender", "SELECT * FROM tblhotlisttender;")
             tablesToBeExportedDic.Add("tblhotlistterms", "SELECT * FROM tblhotlistterms;")
             tablesToBeExportedDic.Add("tblhotlisttimezones", "SELECT * FROM tblhotlisttimezones;")
-            tablesToBeExportedDic.Add("tblhotlisttokrewards", "SELECT * FROM tblhottokrewards;")
+            tablesToBeExportedDic.Add("tblhotlisttokrewards", "SELECT * FROM tblhotlisttokrewards;")
             tablesToBeExportedDic.Add("tblhotlistum", "SELECT * FROM tblhotlistum;")
             tablesToBeExportedDic.Add("tblhotlistvcondition", "SELECT * FROM tblhotlistvcondition;")
             tablesToBeExportedDic.Add("tblhotlistvmake", "SELECT * FROM tblhotlistvmake;")
@@ -3640,7 +3641,7 @@ Public Class DataAccess
             Dim tablesToBeExportedDic As New Dictionary(Of String, String)
             tablesToBeExportedDic.Add("tblsysdef", "SELECT * FROM tblsysdef;")
             tablesToBeExportedDic.Add("tblsyssec", "SELECT * FROM tblsyssec;")
-            tablesToBeExportedDic.Add("tblsysstations", "SELECT * FROM tblstations;")
+            tablesToBeExportedDic.Add("tblsysstations", "SELECT * FROM tblsysstations;")
             mb.ExportInfo.TablesToBeExportedDic = tablesToBeExportedDic
             mb.ExportInfo.ExportProcedures = False '----> this option will skip exporting Stored Procedures
             mb.ExportToFile(path)
@@ -3740,12 +3741,12 @@ Public Class DataAccess
         End Try
     End Sub
     ''' <summary>
-    ''' Quotes a CSV field only when it contains the separator, doubling every group character
-    ''' inside it first. Example with ";" and a double quote: a;"b becomes "a;""b", and abc stays
-    ''' abc. value must not be Nothing, or Contains throws.
+    ''' Quotes a CSV field only when it contains the separator or a line break, doubling every
+    ''' group character inside it first. Example with ";" and a double quote: a;"b becomes "a;""b",
+    ''' and abc stays abc. value must not be Nothing, or Contains throws.
     ''' </summary>
     Public Function wrapValue(ByVal value As String, ByVal group As String, ByVal separator As String) As String
-        If value.Contains(separator) Then
+        If value.Contains(separator) OrElse value.Contains(vbLf) OrElse value.Contains(vbCr) Then
             ' Doubling comes before wrapping, so the two quotes added next are not themselves
             ' doubled.
             If value.Contains(group) Then value = value.Replace(group, group & group)
@@ -3946,6 +3947,7 @@ Public Class DataAccess
             ' da is replaced by an adapter bound to this query. GetDataSet and Save set its
             ' SelectCommand again, so later calls keep working with this adapter.
             da = New MySqlDataAdapter("SHOW TABLES IN elronix;", conn)
+            ds.Reset()
             da.Fill(ds)
             ' Column 0 of each row holds one table name.
             For i = 0 To ds.Tables(0).Rows.Count - 1

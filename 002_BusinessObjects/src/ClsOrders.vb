@@ -634,7 +634,7 @@ Public Class ClsOrders
             paramsOrd(18) = New MySqlParameter("iStation", order.orderStation)
             paramsOrd(19) = New MySqlParameter("iDeliveryFee", order.ordDeliveryFee)
             paramsOrd(20) = New MySqlParameter("iSettled", order.orderSettled)
-            paramsOrd(21) = New MySqlParameter("iSplit", order.OrderNumber)
+            paramsOrd(21) = New MySqlParameter("iSplit", order.orderSplit)
             paramsOrd(22) = New MySqlParameter("iTicketID", order.orderTicketID)
             paramsOrd(23) = New MySqlParameter("iStatus", order.orderStatus)
             paramsOrd(24) = New MySqlParameter("iRecalled", order.orderRecalled)
@@ -978,12 +978,15 @@ Public Class ClsOrders
             req.CookieContainer = cookieJar
             ' The timeout is in milliseconds: 30000 is 30 seconds.
             req.Timeout = 30000
-            Dim resp As IO.Stream = req.GetResponse.GetResponseStream()
-            Dim sr As New IO.StreamReader(resp)
-            Dim outString As String = sr.ReadToEnd()
-            sr.Close()
-            resp.Close()
-            Return outString
+            ' The Using closes the response, and with it the connection, when the read fails too.
+            Using response As WebResponse = req.GetResponse
+                Dim resp As IO.Stream = response.GetResponseStream()
+                Dim sr As New IO.StreamReader(resp)
+                Dim outString As String = sr.ReadToEnd()
+                sr.Close()
+                resp.Close()
+                Return outString
+            End Using
         Catch ex As Exception
             Throw ex
         End Try

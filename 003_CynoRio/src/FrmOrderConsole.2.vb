@@ -394,6 +394,9 @@ Partial Public Class FrmOrderConsole
             Me.Cursor = Cursors.Default
             mnul = False
             Timer1.Start()
+            statusbarlbl.Font = New Font("Arial", 9.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+            statusbarlbl.ForeColor = Color.DarkRed
+            statusbarlbl.Text = "ERROR: " + ex.Message
             Exit Sub
         End Try
 
@@ -448,7 +451,7 @@ Partial Public Class FrmOrderConsole
 
     ''' <summary>
     ''' Without an As clause this returns Object holding ShowDialog's DialogResult. No caller here
-    ''' uses it.
+    ''' uses it. The prompt is disposed once it closes.
     ''' </summary>
     Private Function ShowTouchPrompt(ByVal message As String, ByVal header As String, ByVal keyboard As Boolean, ByVal b1Text As String, ByVal b2Text As String, ByVal b2Enabled As Boolean, ByVal id As Integer, ByVal TechMsg As Boolean)
 
@@ -501,7 +504,8 @@ Partial Public Class FrmOrderConsole
         f.cmdCancel.Text = b2Text
         f.pID = id
         f.cmdCancel.Visible = b2Enabled
-        Return f.ShowDialog()
+        ShowTouchPrompt = f.ShowDialog()
+        f.Dispose()
 
 
     End Function
@@ -523,6 +527,9 @@ Partial Public Class FrmOrderConsole
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Timer1.Start()
+            statusbarlbl.Font = New Font("Arial", 9.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+            statusbarlbl.ForeColor = Color.DarkRed
+            statusbarlbl.Text = "ERROR: " + ex.Message
             Exit Sub
         End Try
 

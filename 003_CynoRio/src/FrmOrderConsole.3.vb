@@ -368,6 +368,9 @@ Partial Public Class FrmOrderConsole
         Catch ex As Exception
             ' Error, return the error message
             wrWebRequest = Nothing
+            ' An HTTP error status carries a response, which is closed to free its connection.
+            Dim errResponse As System.Net.WebResponse = TryCast(ex, System.Net.WebException)?.Response
+            If errResponse IsNot Nothing Then errResponse.Close()
             ' Any failure, including a timeout or an HTTP error status, returns its message.
             Return ex.Message
         End Try

@@ -240,13 +240,15 @@ Partial Public Class FrmOrderConsole
             For Each row As DataRow In dt.Rows()
                 If row("Synced") = "True" Then
                     Dim Completed As Boolean = False
-                    ' The loop ends only once MarkItemSynced returns without throwing.
+                    ' A failure to mark an item ends the sync with its error, and the items not
+                    ' yet marked stay unsynced.
                     While Completed = False
                         Try
                             Dim w2 As New clsWooCom(myConnString)
                             w2.MarkItemSynced(row("AutoID"))
                             Completed = True
                         Catch ex As Exception
+                            Throw ex
                         End Try
                     End While
                 End If
@@ -312,18 +314,21 @@ Partial Public Class FrmOrderConsole
             If iPostData <> "" Then
                 Dim postBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(iPostData)
                 request.ContentLength = postBytes.Length
-                Dim requestStream As IO.Stream = request.GetRequestStream()
-                requestStream.Write(postBytes, 0, postBytes.Length)
-                requestStream.Close()
+                Using requestStream As IO.Stream = request.GetRequestStream()
+                    requestStream.Write(postBytes, 0, postBytes.Length)
+                End Using
             End If
 
 
-            stream = request.GetResponse().GetResponseStream()
-            Dim reader As New IO.StreamReader(stream)
-            Dim html As String = reader.ReadToEnd
-            reader.Close()
-            stream.Close()
-            Return html
+            ' The Using closes the response, and with it the connection, when the read fails too.
+            Using response As WebResponse = request.GetResponse()
+                stream = response.GetResponseStream()
+                Dim reader As New IO.StreamReader(stream)
+                Dim html As String = reader.ReadToEnd
+                reader.Close()
+                stream.Close()
+                Return html
+            End Using
 
         Catch ex As Exception
             Throw ex

@@ -80,14 +80,10 @@ Partial Public Class FrmOrderConsole
     Friend WithEvents tspSyncInv As System.Windows.Forms.ToolStripButton
 
     ''' <summary>
-    ''' Runs setup and then takes the connection handle into da; it gives the caller no sign of
-    ''' success or failure.
+    ''' Runs setup and then takes the connection handle into da; an error in setup reaches the
+    ''' caller.
     ''' </summary>
     Public Sub InitializeDataAccess(connString As String)
-        ' Any error in the two calls below is silently skipped: if InitializeConnection raises,
-        ' RetrieveConnection still runs, and if RetrieveConnection raises, da keeps whatever value
-        ' it held before.
-        On Error Resume Next
         '-- Initialize the connecction on startup:
         ClsSC.InitializeConnection(connString)
         ' Fetched only after InitializeConnection so that da is read after setup with this

@@ -80,7 +80,7 @@ Public Class FrmOrderDetails
     End Sub
     ''' <summary>
     ''' Keyboard mode gives 28-high buttons and the other mode 50-high; a technical message gets a
-    ''' taller label with the buttons pushed below it.
+    ''' taller label with the buttons pushed below it. The prompt is disposed once it closes.
     ''' </summary>
     Public Function ShowTouchPrompt(ByVal message As String, ByVal header As String, ByVal keyboard As Boolean, ByVal b1Text As String, ByVal b2Text As String, ByVal b2Enabled As Boolean, ByVal id As Integer, ByVal TechMsg As Boolean) As Object
         Dim Prompt As New FrmTouchPrompts
@@ -123,6 +123,7 @@ Public Class FrmOrderDetails
         Prompt.cmdCancel.Text = b2Text
         Prompt.pID = id
         Prompt.cmdCancel.Visible = b2Enabled
-        Return Prompt.ShowDialog
+        ShowTouchPrompt = Prompt.ShowDialog
+        Prompt.Dispose()
     End Function
 End Class

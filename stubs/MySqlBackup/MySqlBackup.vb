@@ -63,22 +63,15 @@ Public Class MySqlBackup
 
     ''' <summary>
     ''' Rows are combined into one INSERT while it stays within MaxSqlLength; a row longer than
-    ''' that goes alone. A column that the SELECT names twice is written once.
+    ''' that goes alone.
     ''' </summary>
     Private Sub ExportRows(ByVal w As StreamWriter, ByVal name As String, ByVal selectSql As String)
         cmd.CommandType = CommandType.Text
         cmd.CommandText = selectSql
         cmd.Parameters.Clear()
         Using rdr As MySqlDataReader = cmd.ExecuteReader()
-            Dim names As New List(Of String)
-            Dim cols As New List(Of Integer)
-            For i As Integer = 0 To rdr.FieldCount - 1
-                If Not names.Contains(rdr.GetName(i)) Then
-                    names.Add(rdr.GetName(i))
-                    cols.Add(i)
-                End If
-            Next
-            Dim header As String = "INSERT INTO " & name & " (" & String.Join(",", names.Select(AddressOf QuoteName)) & ") VALUES "
+            Dim cols As IEnumerable(Of Integer) = Enumerable.Range(0, rdr.FieldCount)
+            Dim header As String = "INSERT INTO " & name & " (" & String.Join(",", cols.Select(Function(i) QuoteName(rdr.GetName(i)))) & ") VALUES "
             Dim sql As New StringBuilder
             While rdr.Read()
                 Dim row As String = "(" & String.Join(",", cols.Select(Function(i) Literal(rdr, i))) & ")"
