@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 Partial Public Class FrmOrderConsole
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Dim repositoryItemTextEdit1 As Object
+    Dim repositoryItemTextEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
 
     ''' <summary>
     ''' The outer Try reports a failed connection test and the inner Try reports a failed load or

@@ -270,7 +270,6 @@ Partial Public Class FrmOrderConsole
 
             ' The interval is set before Start, so the first tick already uses the saved value.
             Timer1.Interval = My.Settings.Interval
-            Dim min As Double = Timer1.Interval / 1000
             LoadOrders48()
             LoadEvents48()
             Timer1.Start()

@@ -173,7 +173,7 @@ Namespace XtraGrid.Columns
         Public ReadOnly Property AppearanceHeader As AppearanceObject
         Public ReadOnly Property AppearanceCell As AppearanceObject
         Public ReadOnly Property DisplayFormat As FormatInfo
-        Public Property ColumnEdit As Object
+        Public Property ColumnEdit As XtraEditors.Repository.RepositoryItemTextEdit
 
         Friend Sub New()
             AppearanceHeader = New AppearanceObject(AddressOf Apply)
@@ -386,7 +386,7 @@ Namespace XtraGrid.Views.Grid
         Private Sub Grid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles grid.CellFormatting
             Dim column As GridColumn = TryCast(grid.Columns(e.ColumnIndex).Tag, GridColumn)
             If column Is Nothing OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Return
-            Dim edit As XtraEditors.Repository.RepositoryItemTextEdit = TryCast(column.ColumnEdit, XtraEditors.Repository.RepositoryItemTextEdit)
+            Dim edit As XtraEditors.Repository.RepositoryItemTextEdit = column.ColumnEdit
             If edit IsNot Nothing AndAlso edit.Mask.UseMaskAsDisplayFormat AndAlso edit.Mask.MaskType = XtraEditors.Mask.MaskType.Simple Then
                 e.Value = edit.Mask.Format(e.Value.ToString())
                 e.FormattingApplied = True
